@@ -1,0 +1,58 @@
+<Assembly: CollectionBehavior(DisableTestParallelization:=True)>
+
+''' <summary>
+''' Runs a test on a thread of its own, as the program's UI thread (with its own Program.Application and
+''' My.Forms), started with the given command line, and answers the modal message boxes it opens.
+''' </summary>
+Friend Class Ui
+    ' The text of each message box shown, in order.
+    Friend ReadOnly Shown As New List(Of String)
+    ' The button to press in each message box, in order; when none is left, the first button.
+    Friend ReadOnly Answers As New Queue(Of String)
+
+    Friend Sub Run(ByVal body As Action, ByVal ParamArray args() As String)
+        Dim failure As Exception = Nothing
+        Dim thread As New Thread(
+            Sub()
+                Try
+                    GetType(ConsoleApplicationBase).GetProperty("InternalCommandLine", BindingFlags.NonPublic Or BindingFlags.Instance) _
+                        .SetValue(Program.Application, New ReadOnlyCollection(Of String)(args))
+                    Dim boxWatch As New System.Windows.Forms.Timer With {.Interval = 100}
+                    AddHandler boxWatch.Tick, AddressOf AnswerBoxes
+                    boxWatch.Start()
+                    body()
+                    boxWatch.Dispose()
+                    For Each form As Form In Application.OpenForms.Cast(Of Form).ToList()
+                        form.Dispose()
+                    Next
+                Catch ex As Exception
+                    failure = ex
+                End Try
+            End Sub)
+        thread.SetApartmentState(ApartmentState.STA)
+        thread.Start()
+        thread.Join()
+        If failure IsNot Nothing Then Throw New Exception(failure.Message, failure)
+    End Sub
+
+    ' Pumps the UI thread's messages until the condition holds; False after the given time.
+    Friend Shared Function PumpUntil(ByVal condition As Func(Of Boolean), Optional ByVal seconds As Integer = 30) As Boolean
+        Dim deadline As Date = Date.Now.AddSeconds(seconds)
+        Do Until condition()
+            If Date.Now > deadline Then Return False
+            Application.DoEvents()
+            Thread.Sleep(20)
+        Loop
+        Return True
+    End Function
+
+    Private Sub AnswerBoxes(ByVal sender As Object, ByVal e As EventArgs)
+        For Each box As Form In Application.OpenForms.Cast(Of Form).Where(Function(f) f.GetType().Name = "MessageBoxForm").ToList()
+            If Not box.Visible Then Continue For
+            Shown.Add(CStr(box.GetType().GetField("msgbox_text", BindingFlags.NonPublic Or BindingFlags.Instance).GetValue(box)))
+            Dim buttons = box.Controls.OfType(Of Button)()
+            Dim answer As String = If(Answers.Count > 0, Answers.Dequeue(), buttons.First().Text)
+            buttons.First(Function(b) b.Text = answer).PerformClick()
+        Next
+    End Sub
+End Class
