@@ -1,38 +1,60 @@
 <Assembly: CollectionBehavior(DisableTestParallelization:=True)>
 
 ''' <summary>
-''' Runs a test on a thread of its own, as the program's UI thread (with its own Program.Application and
+''' Runs each test on one thread kept for them, as the program's UI thread (with its My.Application and
 ''' My.Forms), started with the given command line, and answers the modal message boxes it opens.
 ''' </summary>
 Friend Class Ui
+    Private Shared ReadOnly tests As New Concurrent.BlockingCollection(Of Action)
+    Private Shared ReadOnly uiThread As Thread = StartUiThread()
+
     ' The text of each message box shown, in order.
     Friend ReadOnly Shown As New List(Of String)
     ' The button to press in each message box, in order; when none is left, the first button.
     Friend ReadOnly Answers As New Queue(Of String)
 
-    Friend Sub Run(ByVal body As Action, ByVal ParamArray args() As String)
-        Dim failure As Exception = Nothing
+    Private Shared Function StartUiThread() As Thread
         Dim thread As New Thread(
             Sub()
+                SynchronizationContext.SetSynchronizationContext(New WindowsFormsSynchronizationContext())
+                For Each test As Action In tests.GetConsumingEnumerable()
+                    test()
+                Next
+            End Sub) With {.IsBackground = True}
+        thread.SetApartmentState(ApartmentState.STA)
+        thread.Start()
+        Return thread
+    End Function
+
+    Friend Sub Run(ByVal body As Action, ByVal ParamArray args() As String)
+        Dim failure As Exception = Nothing
+        Dim done As New ManualResetEventSlim
+        Dim recordFailure As ThreadExceptionEventHandler = Sub(sender, e) failure = If(failure, e.Exception)
+        tests.Add(
+            Sub()
+                Dim boxWatch As New System.Windows.Forms.Timer With {.Interval = 100}
                 Try
                     GetType(ConsoleApplicationBase).GetProperty("InternalCommandLine", BindingFlags.NonPublic Or BindingFlags.Instance) _
                         .SetValue(Program.Application, New ReadOnlyCollection(Of String)(args))
-                    Dim boxWatch As New System.Windows.Forms.Timer With {.Interval = 100}
+                    AddHandler Application.ThreadException, recordFailure
                     AddHandler boxWatch.Tick, AddressOf AnswerBoxes
                     boxWatch.Start()
                     body()
+                Catch ex As Exception
+                    failure = If(failure, ex)
+                Finally
+                    ' Lets what the test started settle, then closes every window it left open.
+                    PumpUntil(Function() False, 1)
                     boxWatch.Dispose()
+                    RemoveHandler Application.ThreadException, recordFailure
                     For Each form As Form In Application.OpenForms.Cast(Of Form).ToList()
                         form.Dispose()
                     Next
-                Catch ex As Exception
-                    failure = ex
+                    done.Set()
                 End Try
             End Sub)
-        thread.SetApartmentState(ApartmentState.STA)
-        thread.Start()
-        thread.Join()
-        If failure IsNot Nothing Then Throw New Exception(failure.Message, failure)
+        done.Wait()
+        If failure IsNot Nothing Then Throw New Exception(failure.ToString(), failure)
     End Sub
 
     ' Pumps the UI thread's messages until the condition holds; False after the given time.
