@@ -3,6 +3,15 @@
 # Arguments go to the program: /S is the background update that the scheduled task runs.
 set -e
 cd "$(dirname "$0")"
-dotnet build -v q -nologo src/ChromiumUpdate.vbproj >/dev/null
+for project in src/ChromiumUpdate.vbproj stubs/DownloadServer/DownloadServer.vbproj; do
+  dotnet build -v q -nologo "$project" >/dev/null
+done
 . stubs/env.sh
+# The download server stand-in, for as long as the program runs; the setting downloadUrl points at it.
+port=${DOWNLOAD_PORT:-8765}
+mono stubs/DownloadServer/bin/Debug/net48/DownloadServer.exe "$port" stubs/DownloadServer/build >/dev/null &
+server=$!
+trap 'kill $server' EXIT
+sed -i "/name=\"downloadUrl\"/,/<\/setting>/ s|<value>.*</value>|<value>http://127.0.0.1:$port/dl/Win</value>|" \
+  src/bin/Debug/net48/ChromiumUpdate.exe.config
 mono src/bin/Debug/net48/ChromiumUpdate.exe "$@"

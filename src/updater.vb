@@ -8,7 +8,7 @@ Public Class updater
         lblDownload.Visible = True
         Dim doDL As New WebClient
         AddHandler doDL.DownloadProgressChanged, AddressOf backgroundTasks.client_ProgressChanged
-        doDL.DownloadFileAsync(New Uri("https://download-chromium.appspot.com/dl/Win"), Path.Combine(Path.GetTempPath(), "chromium.zip"))
+        doDL.DownloadFileAsync(New Uri(My.Settings.downloadUrl), Path.Combine(Path.GetTempPath(), "chromium.zip"))
     End Sub
 
     Private Sub doBackup()

@@ -91,6 +91,15 @@ Namespace My
                 Me("lastUpdate") = value
             End Set
         End Property
+        
+        <Global.System.Configuration.ApplicationScopedSettingAttribute(),  _
+         Global.System.Diagnostics.DebuggerNonUserCodeAttribute(),  _
+         Global.System.Configuration.DefaultSettingValueAttribute("https://download-chromium.appspot.com/dl/Win")>  _
+        Public ReadOnly Property downloadUrl() As String
+            Get
+                Return CType(Me("downloadUrl"),String)
+            End Get
+        End Property
     End Class
 End Namespace
 
