@@ -18,17 +18,17 @@ Public Class settings
             cmbUpdateFreq.SelectedIndex = 0
             ' With a null provider, ParseExact uses the current culture's date separator and AM/PM
             ' designators, so a stored value only parses if it was written in that form.
-            dtPickerTime.Value = Date.ParseExact(strSplit(1), "M/dd/yyyy h:mm:ss tt", Nothing)
+            dtPickerTime.Value = Date.ParseExact(strSplit(1), "M/d/yyyy h:mm:ss tt", Nothing)
         ElseIf strSplit(0) = "W" Then
             cmbUpdateFreq.SelectedIndex = 1
-            dtPickerTime.Value = Date.ParseExact(strSplit(1), "M/dd/yyyy h:mm:ss tt", Nothing)
+            dtPickerTime.Value = Date.ParseExact(strSplit(1), "M/d/yyyy h:mm:ss tt", Nothing)
             ' The stored value is a full date, but the picker's "dddd" format shows only its
             ' weekday.
-            dtPickerDay.Value = Date.ParseExact(strSplit(2), "M/dd/yyyy h:mm:ss tt", Nothing)
+            dtPickerDay.Value = Date.ParseExact(strSplit(2), "M/d/yyyy h:mm:ss tt", Nothing)
         ElseIf strSplit(0) = "M" Then
             cmbUpdateFreq.SelectedIndex = 2
-            dtPickerTime.Value = Date.ParseExact(strSplit(1), "M/dd/yyyy h:mm:ss tt", Nothing)
-            dtPickerDOM.Value = Date.ParseExact(strSplit(2), "M/dd/yyyy h:mm:ss tt", Nothing)
+            dtPickerTime.Value = Date.ParseExact(strSplit(1), "M/d/yyyy h:mm:ss tt", Nothing)
+            dtPickerDOM.Value = Date.ParseExact(strSplit(2), "M/d/yyyy h:mm:ss tt", Nothing)
         End If
     End Sub
 
