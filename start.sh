@@ -15,3 +15,5 @@ trap 'kill $server' EXIT
 sed -i "/name=\"downloadUrl\"/,/<\/setting>/ s|<value>.*</value>|<value>http://127.0.0.1:$port/dl/Win</value>|" \
   src/bin/Debug/net48/ChromiumUpdate.exe.config
 mono src/bin/Debug/net48/ChromiumUpdate.exe "$@"
+# Reset restarts the program as a new process; the server stays until that one ends too.
+while pgrep -f src/bin/Debug/net48/ChromiumUpdate.exe >/dev/null; do sleep 1; done
