@@ -2,7 +2,6 @@
 ' which updater.unZip calls. There is no COM here, so this file is compiled into the program.
 ' Only the members the program calls are here. CopyHere of a zip file's Items unpacks the zip into the
 ' folder, through System.IO.Compression.
-Imports System.IO.Compression
 
 Namespace Shell32
 
