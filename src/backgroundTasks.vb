@@ -85,6 +85,8 @@ Module backgroundTasks
 
         Dim bytesIn As Double = Double.Parse(e.BytesReceived.ToString)
         Dim totalBytes As Double = Double.Parse(e.TotalBytesToReceive.ToString)
+        ' -1 when the server sends no length; the finished download then completes the step.
+        If totalBytes < 0 Then Exit Sub
         ' For example, 512 of 2048 bytes gives 25.
         Dim percentage As Double = bytesIn / totalBytes * 100
 

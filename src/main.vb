@@ -45,7 +45,8 @@ Public Class main
         ' Only the first argument is checked. Any other argument skips all setup below and leaves
         ' the labels at their designer text.
         updater.Show()
-        Me.Visible = False
+        ' The form is shown once Load returns, so it is hidden after that.
+        BeginInvoke(New MethodInvoker(AddressOf Hide))
       End If
       ' Otherwise, present the user with a primary window
     Else

@@ -48,9 +48,9 @@ Public Class settings
         Dim Dbox As New FolderBrowserDialog                      'Open a FolderBrowserDialog for the user to choose an install location
 
         Dbox.RootFolder = Environment.SpecialFolder.MyComputer
-        ' This drops the last 9 characters, the length of the "\Chromium" suffix added below. For
-        ' example, "C:\Program Files (x86)\Chromium" opens at "C:\Program Files (x86)".
-        Dbox.SelectedPath = My.Settings.chromiumInstallLocation.Substring(0, ((My.Settings.chromiumInstallLocation.Length) - 9))
+        ' The dialog opens at the folder above the install folder. For example,
+        ' "C:\Program Files (x86)\Chromium" opens at "C:\Program Files (x86)".
+        Dbox.SelectedPath = Path.GetDirectoryName(My.Settings.chromiumInstallLocation.TrimEnd("\"c))
         Dbox.Description = "Please select the install directory."
 
         If Dbox.ShowDialog() = Windows.Forms.DialogResult.OK Then

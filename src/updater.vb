@@ -8,7 +8,28 @@ Public Class updater
         lblDownload.Visible = True
         Dim doDL As New WebClient
         AddHandler doDL.DownloadProgressChanged, AddressOf backgroundTasks.client_ProgressChanged
+        AddHandler doDL.DownloadFileCompleted, AddressOf doDL_DownloadFileCompleted
         doDL.DownloadFileAsync(New Uri(My.Settings.downloadUrl), Path.Combine(Path.GetTempPath(), "chromium.zip"))
+    End Sub
+
+    Private Sub doDL_DownloadFileCompleted(ByVal sender As Object, ByVal e As System.ComponentModel.AsyncCompletedEventArgs)
+        If e.Error IsNot Nothing Then
+            MsgBox("The download failed: " & e.Error.Message)
+            If My.Application.CommandLineArgs.Count > 0 AndAlso My.Application.CommandLineArgs.Item(0) = "/S" Then
+                main.Close()
+                Application.Exit()
+            Else
+                main.buttonUpdateNow.Enabled = True
+                main.buttonSettings.Enabled = True
+                main.buttonSchedule.Enabled = True
+                main.buttonAbout.Enabled = True
+                main.Focus()
+                Me.Close()
+            End If
+        ElseIf progTotal.Style = ProgressBarStyle.Marquee Then
+            ' Still at the download step: a server that sends no length gives no progress to 100.
+            progUpdate.Value = 100
+        End If
     End Sub
 
     Private Sub doBackup()
@@ -40,7 +61,7 @@ Public Class updater
         Else
             Dim currentLoc = My.Settings.chromiumInstallLocation
             Dim bakLocation = My.Settings.chromiumInstallLocation & "\bak"
-            Dim bakLocationDir = My.Settings.chromiumInstallLocation.Substring(0, My.Settings.chromiumInstallLocation.Length - 9) & "\bak"
+            Dim bakLocationDir = Path.Combine(Path.GetDirectoryName(currentLoc.TrimEnd("\"c)), "bak")
             progUpdate.Value = 25
             If Directory.Exists(currentLoc) Then
                 If Directory.Exists(bakLocationDir) Then

@@ -23,7 +23,8 @@ Public Class UpdaterTests
         server.Stop()
     End Sub
 
-    Private Sub AssertInstalled()
+    Private Sub AssertInstalled(Optional ByVal installFolder As String = Nothing)
+        installFolder = If(installFolder, Me.installFolder)
         Assert.True(File.Exists(Path.Combine(installFolder, "chrome.exe")))
         Assert.True(File.Exists(Path.Combine(installFolder, "locales", "en-US.pak")))
         Assert.True(File.Exists(Path.Combine(installFolder, "bak", "old.txt")))
@@ -32,8 +33,14 @@ Public Class UpdaterTests
         Assert.Contains("Chromium successfully updated.", ui.Shown)
     End Sub
 
-    <Fact>
-    Public Sub UpdateNowInstallsTheNewBuild()
+    ' The old install is backed up beside it whatever the folder's name.
+    <Theory>
+    <InlineData("Chromium")>
+    <InlineData("Chrome")>
+    Public Sub UpdateNowInstallsTheNewBuild(ByVal folderName As String)
+        Dim folder As String = Path.Combine(Path.GetDirectoryName(installFolder), folderName)
+        If folder <> installFolder Then Directory.Move(installFolder, folder)
+        Program.Settings.chromiumInstallLocation = folder
         ui.Run(Sub()
                    Dim main = Program.MyProject.Forms.main
                    main.Show()
@@ -42,8 +49,22 @@ Public Class UpdaterTests
                    Assert.True(Ui.PumpUntil(Function() main.lastUpdate.Text = "Last update: Just now"))
                    Assert.True(main.buttonUpdateNow.Enabled AndAlso main.buttonSettings.Enabled)
                End Sub)
-        AssertInstalled()
+        AssertInstalled(folder)
         Assert.Equal(Date.Now.ToString("yyyy.MM.dd"), Program.Settings.lastUpdate)
+    End Sub
+
+    <Fact>
+    Public Sub UpdateNowWhoseDownloadFailsSaysSoAndGivesTheMainWindowBack()
+        Program.Settings("downloadUrl") &= "Missing"
+        ui.Run(Sub()
+                   Dim main = Program.MyProject.Forms.main
+                   main.Show()
+                   main.buttonUpdateNow.PerformClick()
+                   Assert.True(Ui.PumpUntil(Function() main.buttonUpdateNow.Enabled AndAlso main.buttonAbout.Enabled, 10))
+                   Assert.False(Application.OpenForms.OfType(Of updater).Any())
+               End Sub)
+        Assert.Equal({"The download failed: The remote server returned an error: (404) Not Found."}, ui.Shown)
+        Assert.True(File.Exists(Path.Combine(installFolder, "old.txt")))
     End Sub
 
     <Fact>
@@ -51,7 +72,8 @@ Public Class UpdaterTests
         ui.Run(Sub()
                    Dim main = Program.MyProject.Forms.main
                    main.Show()
-                   Assert.True(Ui.PumpUntil(Function() main.IsDisposed OrElse Not main.Visible))
+                   Application.DoEvents()
+                   Assert.False(main.Visible)
                    Assert.True(Ui.PumpUntil(Function() main.IsDisposed))
                End Sub, "/S")
         AssertInstalled()
