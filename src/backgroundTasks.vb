@@ -52,6 +52,7 @@ Module backgroundTasks
         Else
 
             My.Settings.updateTime = "NONE"
+            Process.Start("schtasks", "/Delete /TN ChromiumUpdateSchedule /F")
 
         End If
 

@@ -50,6 +50,10 @@ Public Class main
       End If
       ' Otherwise, present the user with a primary window
     Else
+      If My.Settings.firstRun = True AndAlso backgroundTasks.is64BitWindows() = False Then
+        ' The default path is under Program Files (x86), which 32-bit Windows lacks.
+        My.Settings.chromiumInstallLocation = "C:\Program Files\Chromium"
+      End If
       If Directory.Exists(My.Settings.chromiumInstallLocation) Then
 
       Else
@@ -58,11 +62,6 @@ Public Class main
       End If
 
       If My.Settings.firstRun = True Then
-        If backgroundTasks.is64BitWindows() = False Then
-          ' The default path is under Program Files (x86), which 32-bit Windows lacks. The
-          ' existence check above has already run against the old default.
-          My.Settings.chromiumInstallLocation = "C:\Program Files\Chromium"
-        End If
         ' All buttons stay disabled until the first-run settings are handled.
         settings.Show()
         buttonUpdateNow.Enabled = False

@@ -56,8 +56,8 @@ Public Class settings
         If Dbox.ShowDialog() = Windows.Forms.DialogResult.OK Then
             ' A drive root already ends in a backslash, so appending one would give
             ' "C:\\Chromium".
-            If Dbox.SelectedPath = "C:\" Then
-                textBoxDirectory.Text = "C:\Chromium"
+            If Dbox.SelectedPath.EndsWith("\") Then
+                textBoxDirectory.Text = Dbox.SelectedPath & "Chromium"
             Else
                 textBoxDirectory.Text = Dbox.SelectedPath & "\" & "Chromium"
             End If

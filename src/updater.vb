@@ -117,11 +117,9 @@ Public Class updater
 
     Private Sub btnCancel_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btnCancel.Click
         If MsgBox("Are you sure you wish to cancel?", MsgBoxStyle.YesNo) = MsgBoxResult.Yes Then
-            If My.Application.CommandLineArgs.Count > 0 Then
-                If My.Application.CommandLineArgs.Item(0) = "/S" Then
-                    main.Close()
-                    Application.Exit()
-                End If
+            If My.Application.CommandLineArgs.Count > 0 AndAlso My.Application.CommandLineArgs.Item(0) = "/S" Then
+                main.Close()
+                Application.Exit()
             Else
                 main.buttonUpdateNow.Enabled = True
                 main.buttonSettings.Enabled = True
