@@ -84,8 +84,8 @@ Module backgroundTasks
 
         ' Find percentage downloaded.
 
-        Dim bytesIn As Double = Double.Parse(e.BytesReceived.ToString)
-        Dim totalBytes As Double = Double.Parse(e.TotalBytesToReceive.ToString)
+        Dim bytesIn As Double = e.BytesReceived
+        Dim totalBytes As Double = e.TotalBytesToReceive
         ' -1 when the server sends no length; the finished download then completes the step.
         If totalBytes < 0 Then Exit Sub
         ' For example, 512 of 2048 bytes gives 25.
@@ -93,7 +93,7 @@ Module backgroundTasks
 
         ' Update the progress bar.
 
-        updater.progUpdate.Value = Integer.Parse(Math.Truncate(percentage).ToString)
+        updater.progUpdate.Value = CInt(Math.Truncate(percentage))
 
     End Sub
 
