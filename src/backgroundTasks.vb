@@ -29,7 +29,7 @@ Module backgroundTasks
                 updateTime = "D." & settings.dtPickerTime.Value.ToString
                 ' /F replaces any existing task with this name, so saving again overwrites the
                 ' schedule rather than adding a second task.
-                Process.Start("schtasks", "/Create /TN ChromiumUpdateSchedule /TR " & Chr(34) & thisAppPath & " /S" & Chr(34) & " /SC DAILY /ST " & settings.dtPickerTime.Value.ToString("HH:mm") & " /F")
+                Process.Start("schtasks", "/Create /TN ChromiumUpdateSchedule /TR " & ControlChars.Quote & thisAppPath & " /S" & ControlChars.Quote & " /SC DAILY /ST " & settings.dtPickerTime.Value.ToString("HH:mm") & " /F")
 
             ElseIf settings.cmbUpdateFreq.SelectedIndex = 1 Then ' User wants weekly automatic updates
 
@@ -37,13 +37,13 @@ Module backgroundTasks
                 updateTime = "W." & settings.dtPickerTime.Value.ToString & "." & settings.dtPickerDay.Value.ToString
 
                 ' Upper-cased day abbreviation, e.g. Monday gives "MON".
-                Process.Start("schtasks", "/Create /TN ChromiumUpdateSchedule /TR " & Chr(34) & thisAppPath & " /S" & Chr(34) & " /SC WEEKLY /D " & settings.dtPickerDay.Value.ToString("ddd").ToUpper & " /ST " & settings.dtPickerTime.Value.ToString("HH:mm") & " /F")
+                Process.Start("schtasks", "/Create /TN ChromiumUpdateSchedule /TR " & ControlChars.Quote & thisAppPath & " /S" & ControlChars.Quote & " /SC WEEKLY /D " & settings.dtPickerDay.Value.ToString("ddd").ToUpper & " /ST " & settings.dtPickerTime.Value.ToString("HH:mm") & " /F")
 
             ElseIf settings.cmbUpdateFreq.SelectedIndex = 2 Then ' User wants monthly automatic updates
 
                 updateTime = "M." & settings.dtPickerTime.Value.ToString & "." & settings.dtPickerDOM.Value.ToString
 
-                Process.Start("schtasks", "/Create /TN ChromiumUpdateSchedule /TR " & Chr(34) & thisAppPath & " /S" & Chr(34) & " /SC MONTHLY /D " & settings.dtPickerDOM.Value.ToString("dd") & " /ST " & settings.dtPickerTime.Value.ToString("HH:mm") & " /F")
+                Process.Start("schtasks", "/Create /TN ChromiumUpdateSchedule /TR " & ControlChars.Quote & thisAppPath & " /S" & ControlChars.Quote & " /SC MONTHLY /D " & settings.dtPickerDOM.Value.ToString("dd") & " /ST " & settings.dtPickerTime.Value.ToString("HH:mm") & " /F")
 
             End If
 

@@ -58,7 +58,7 @@ Public Class main
 
       Else
         ' If the user is a first-time user or does not have Chromium installed, let him specify his install path.
-        MsgBox("Chromium Updater did not detect an active Chromium installation in the default location. Please specify the location of your existing Chromium install, if any, or the location you wish Chromium to be installed to.", 48, "Not found")
+        MsgBox("Chromium Updater did not detect an active Chromium installation in the default location. Please specify the location of your existing Chromium install, if any, or the location you wish Chromium to be installed to.", MsgBoxStyle.Exclamation, "Not found")
       End If
 
       If My.Settings.firstRun = True Then
@@ -104,7 +104,7 @@ Public Class main
       updater.Show()
     Else
       ' If the user is a first-time user or does not have Chromium installed, let him specify his install path.
-      MsgBox("Chromium Updater did not detect an active Chromium installation in the default location. Please specify the location of your existing Chromium install, if any, or the location you wish Chromium to be installed to.", 48, "Not found")
+      MsgBox("Chromium Updater did not detect an active Chromium installation in the default location. Please specify the location of your existing Chromium install, if any, or the location you wish Chromium to be installed to.", MsgBoxStyle.Exclamation, "Not found")
     End If
   End Sub
 End Class
