@@ -106,13 +106,11 @@ Module backgroundTasks
         Dim files() As String = System.IO.Directory.GetFiles(fromDir)
 
         Dim str As String
-        Dim num As Integer
 
         For Each str In files
-            ' num is the length of the part after fromDir, e.g. "C:\a\b.txt" under "C:\a" gives
-            ' "\b.txt", which is appended to toDir.
-            num = str.Length - fromDir.Length
-            System.IO.File.Move(str, toDir & str.Substring(str.Length - num))
+            ' The part after fromDir, e.g. "C:\a\b.txt" under "C:\a" gives "\b.txt", is appended to
+            ' toDir.
+            System.IO.File.Move(str, toDir & str.Substring(fromDir.Length))
         Next
 
         Dim subdirs() As String = System.IO.Directory.GetDirectories(fromDir)
@@ -120,9 +118,8 @@ Module backgroundTasks
         Dim dr As String
 
         For Each dr In subdirs
-            num = dr.Length - fromDir.Length
             ' Only files are moved; the emptied source folders are left in place.
-            recursiveMove(dr, toDir & dr.Substring(dr.Length - num))
+            recursiveMove(dr, toDir & dr.Substring(fromDir.Length))
         Next
 
     End Sub
