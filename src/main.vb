@@ -31,7 +31,7 @@ Public Class main
 
     buttonUpdateNow.Enabled = False
   End Sub
-  Private Sub ButtonAbout_Click(sender As Object, e As EventArgs) Handles buttonAbout.Click
+  Private Sub buttonAbout_Click(sender As Object, e As EventArgs) Handles buttonAbout.Click
     showOptions("about")
   End Sub
 

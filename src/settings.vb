@@ -32,7 +32,7 @@ Public Class settings
         End If
     End Sub
 
-    Private Sub firstRun_Load(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MyBase.Load
+    Private Sub settings_Load(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MyBase.Load
         Me.TopMost = True
         progressFirstRun.Value = 25
         textBoxDirectory.Text = My.Settings.chromiumInstallLocation
