@@ -5,7 +5,7 @@ export MONO_IOMAP=all LANG=en_US.UTF-8
 # The registry stand-in: Mono reads HKEY_LOCAL_MACHINE from this folder. Its CPU Identifier follows this machine.
 case $(uname -m) in i?86) arch=x86 ;; *) arch=x64 ;; esac
 export MONO_REGISTRY_PATH=$here/registry/$arch
-# Stand-ins for commands (schtasks, xdg-open) come first.
+# The schtasks stand-in comes first.
 export PATH=$here:$PATH
 # A display: Xvfb, unless one is set already.
 if [ -z "${DISPLAY:-}" ]; then
